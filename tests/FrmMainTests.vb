@@ -76,10 +76,9 @@ Public Class FrmMainTests
                 Assert.Equal("Programado por obvatia", Named(frm, "lblCompany").Text)
                 Assert.Equal("Copyright © obvatia", Named(frm, "lblCopyright").Text)
                 For Each name In {"btnModify", "btnSave", "lbItemsList", "tbItemName"}
-                    Assert.False(frm.Controls(name).Enabled, name)
+                    Assert.False(Named(frm, name).Enabled, name)
                 Next
-                frm.Close()
-            End Sub, Yes)
+            End Sub, CloseWindow, Yes)
     End Sub
 
     <Fact>
