@@ -43,7 +43,7 @@ Public Class frmMain
 
         ' Desactivamos los botones y controles
         btnModify.Enabled = False
-        ' These stay disabled until a file loads, since saving reads 514 entries from both lists.
+        ' These stay disabled until a file loads, since saving reads every entry from both lists.
         btnSave.Enabled = False
         lbItemsList.Enabled = False
         tbItemName.Enabled = False
@@ -98,7 +98,7 @@ Public Class frmMain
             index = 0
 
             ' Recorremos la lista
-            For index = 0 To 513
+            For index = 0 To lbIndexList.Items.Count - 1
                 ' Obtenemos el byte x e y
                 byteX = Val("&h" + Mid(lbIndexList.Items(index), 1, 2))
                 ' For example, "0A01" gives byteX = &H0A (10) and byteY = &H01.
@@ -116,7 +116,7 @@ Public Class frmMain
                 Next counter
 
                 ' Si no es el último index
-                If index <> 513 Then
+                If index <> lbIndexList.Items.Count - 1 Then
                     ' Chr(0) is written as a Char, which the writer's default UTF-8 encoding
                     ' stores as a single 0 byte.
                     bw.Write(Chr(0))
