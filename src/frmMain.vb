@@ -172,7 +172,7 @@ Public Class frmMain
 
             reading = False
             asciipair = 0
-            ' There are 514 slots, 0 to 513, one per record.
+            ' There are 514 slots, 0 to 513, one per record; a longer file adds more below.
             ReDim main(513)
             index = 0
             ' Parseamos los datos
@@ -195,6 +195,7 @@ Public Class frmMain
                 If (reading = True) Then
                     If byteArray(j) = 0 Then
                         index = index + 1
+                        If index > UBound(main) Then ReDim Preserve main(index)
                         asciipair = 0
                         reading = False
                     Else
