@@ -158,7 +158,7 @@ Public Class frmMain
             tbItemName.Enabled = True
 
             ' Abrimos el archivo
-            Dim fs As New FileStream(filePath, FileMode.Open)
+            Dim fs As New FileStream(filePath, FileMode.Open, FileAccess.Read)
             Dim br As New BinaryReader(fs)
             infoFile = New FileInfo(filePath)
 
