@@ -3,7 +3,7 @@ Imports System.IO
 Public Class frmMain
 
     ' Evento que comprueba si quiere salir de la aplicación
-    Private Sub frmMain_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' Setting e.Cancel to True keeps the form open. btnExit goes through this same prompt.
         Dim respuesta As DialogResult
