@@ -25,7 +25,7 @@ Partial Class frmMain
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmMain))
         Me.lbIndexList = New System.Windows.Forms.ListBox()
         Me.lbItemsList = New System.Windows.Forms.ListBox()
-        Me.lbItem = New System.Windows.Forms.Label()
+        Me.lblItemName = New System.Windows.Forms.Label()
         Me.tbItemName = New System.Windows.Forms.TextBox()
         Me.lblItemList = New System.Windows.Forms.Label()
         Me.btnModify = New System.Windows.Forms.Button()
@@ -60,14 +60,14 @@ Partial Class frmMain
         Me.lbItemsList.Size = New System.Drawing.Size(134, 270)
         Me.lbItemsList.TabIndex = 0
         '
-        'lbItem
+        'lblItemName
         '
-        Me.lbItem.AutoSize = True
-        Me.lbItem.Location = New System.Drawing.Point(221, 24)
-        Me.lbItem.Name = "lbItem"
-        Me.lbItem.Size = New System.Drawing.Size(93, 13)
-        Me.lbItem.TabIndex = 2
-        Me.lbItem.Text = "Nombre del objeto"
+        Me.lblItemName.AutoSize = True
+        Me.lblItemName.Location = New System.Drawing.Point(221, 24)
+        Me.lblItemName.Name = "lblItemName"
+        Me.lblItemName.Size = New System.Drawing.Size(93, 13)
+        Me.lblItemName.TabIndex = 2
+        Me.lblItemName.Text = "Nombre del objeto"
         '
         'tbItemName
         '
@@ -184,7 +184,7 @@ Partial Class frmMain
         Me.Controls.Add(Me.btnModify)
         Me.Controls.Add(Me.lblItemList)
         Me.Controls.Add(Me.tbItemName)
-        Me.Controls.Add(Me.lbItem)
+        Me.Controls.Add(Me.lblItemName)
         Me.Controls.Add(Me.lbItemsList)
         Me.Controls.Add(Me.lbIndexList)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -198,7 +198,7 @@ Partial Class frmMain
     End Sub
     Friend WithEvents lbIndexList As System.Windows.Forms.ListBox
     Friend WithEvents lbItemsList As System.Windows.Forms.ListBox
-    Friend WithEvents lbItem As System.Windows.Forms.Label
+    Friend WithEvents lblItemName As System.Windows.Forms.Label
     Friend WithEvents tbItemName As System.Windows.Forms.TextBox
     Friend WithEvents lblItemList As System.Windows.Forms.Label
     Friend WithEvents btnModify As System.Windows.Forms.Button
