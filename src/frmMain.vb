@@ -142,8 +142,8 @@ Public Class frmMain
         Dim index As Integer
         Dim x As Integer
         Dim reading As Boolean
-        Dim asciipair As Integer
-        Dim main As String()
+        Dim codeBytesRead As Integer
+        Dim records As String()
         Dim infoFile As FileInfo
 
         ' Miramos si pulsó Cargar y se ha seleccionado un archivo
@@ -171,22 +171,22 @@ Public Class frmMain
 
 
             reading = False
-            asciipair = 0
+            codeBytesRead = 0
             ' There are 514 slots, 0 to 513, one per record; a longer file adds more below.
-            ReDim main(513)
+            ReDim records(513)
             index = 0
             ' Parseamos los datos
             For j = 0 To infoFile.Length - 1
-                If (asciipair < 2) Then
-                    asciipair = asciipair + 1
+                If (codeBytesRead < 2) Then
+                    codeBytesRead = codeBytesRead + 1
 
                     ' Pad each code byte to two hex digits so every code takes exactly four
                     ' characters. For example, 0x5 becomes "05" and 0x0A stays "0A", and the split
                     ' below at character 5 relies on this.
                     If Len(Hex(byteArray(j))) = 1 Then
-                        main(index) = main(index) & "0" & Hex(byteArray(j))
+                        records(index) = records(index) & "0" & Hex(byteArray(j))
                     Else
-                        main(index) = main(index) & Hex(byteArray(j))
+                        records(index) = records(index) & Hex(byteArray(j))
                     End If
                 End If
                 ' Test reading before it is set below, so the second code byte is not also added
@@ -195,14 +195,14 @@ Public Class frmMain
                 If (reading = True) Then
                     If byteArray(j) = 0 Then
                         index = index + 1
-                        If index > UBound(main) Then ReDim Preserve main(index)
-                        asciipair = 0
+                        If index > UBound(records) Then ReDim Preserve records(index)
+                        codeBytesRead = 0
                         reading = False
                     Else
-                        main(index) = main(index) & Chr(byteArray(j))
+                        records(index) = records(index) & Chr(byteArray(j))
                     End If
                 End If
-                If (asciipair = 2) Then
+                If (codeBytesRead = 2) Then
                     reading = True
                 End If
             Next j
@@ -214,8 +214,8 @@ Public Class frmMain
             ' The last record has no terminating zero, so index ends at 513 and this adds 514
             ' entries. The two lists stay parallel, and position i in each is the same record.
             For x = 0 To index
-                lbIndexList.Items.Add(Mid(main(x), 1, 4))
-                lbItemsList.Items.Add(Mid(main(x), 5, Len(main(x))))
+                lbIndexList.Items.Add(Mid(records(x), 1, 4))
+                lbItemsList.Items.Add(Mid(records(x), 5, Len(records(x))))
             Next x
 
             ' Seteamos el textbox
