@@ -111,7 +111,7 @@ Public Class frmMain
                 ' Escribimos el nombre de cada index
                 For counter = 1 To Len(lbItemsList.Items(index))
                     ' Asc maps each character back to one byte. This mirrors Chr in the loader.
-                    byteAsciiChar = Val(Asc(Mid(lbItemsList.Items(index), counter, 1)))
+                    byteAsciiChar = Asc(Mid(lbItemsList.Items(index), counter, 1))
                     bw.Write(byteAsciiChar)
                 Next counter
 
