@@ -28,8 +28,12 @@ Public Class FrmMainTests
         ' Mono's Timer does not tick again inside its own Tick, so a step that opens a dialog runs after it.
         AddHandler timer.Tick,
             Sub()
+                ' A dialog that has just closed can still have its ShowDialog on the stack; frmMain waits until it returns.
+                Dim insideDialog = New StackTrace().GetFrames().Any(Function(f) f.GetMethod()?.Name = "ShowDialog")
+                If failure IsNot Nothing AndAlso Not insideDialog Then Application.ExitThread()
                 If pending.Count = 0 Then Return
                 Dim dialog = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal)
+                If dialog Is Nothing AndAlso insideDialog Then Return
                 Dim nextStep = pending.Dequeue()
                 frm.BeginInvoke(
                     Sub()
@@ -38,7 +42,7 @@ Public Class FrmMainTests
                         Catch ex As Exception
                             failure = ex
                             pending.Clear()
-                            Application.ExitThread()
+                            dialog?.Close()
                         End Try
                     End Sub)
             End Sub
